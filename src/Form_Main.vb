@@ -38,6 +38,8 @@ Public Class Form_Main
     End Sub
 
     Sub Donate_Set()
+        PB_Donate.Visible = Not PRG_Donate
+        Label_Donate.Visible = Not PRG_Donate
     End Sub
 
     Private Sub Timer_Update_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Update.Tick
