@@ -183,24 +183,35 @@ Public Class Form_Main
         Button_Disk_Analyze.Enabled = False
         Button_Disk_Wipe.Enabled = False
         Application.DoEvents()
-        ' The backslash is needed: "D:" alone refers to the current directory on that drive, not
-        ' its root.
-        Dirs = System.IO.Directory.GetDirectories(cur_Drive & "\")
-        Files = Nothing
-        cur_Dir = ""
-        cur_File_String = ""
-        totFiles = 0
-        curFile = 0
-        'tolgo i file di root
-        Files = System.IO.Directory.GetFiles(cur_Drive & "\", "*.*", System.IO.SearchOption.TopDirectoryOnly)
+        Try
+            ' The backslash is needed: "D:" alone refers to the current directory on that drive, not
+            ' its root.
+            Dirs = System.IO.Directory.GetDirectories(cur_Drive & "\")
+            Files = Nothing
+            cur_Dir = ""
+            cur_File_String = ""
+            totFiles = 0
+            curFile = 0
+            'tolgo i file di root
+            Files = System.IO.Directory.GetFiles(cur_Drive & "\", "*.*", System.IO.SearchOption.TopDirectoryOnly)
+        Catch ex As Exception
+            ' The drive was removed or can't be read since it was listed: nothing is counted, so
+            ' a wipe that called this stops at "No files present".
+            Call Update_LOG("[ERROR] Disk_Analyze(" & cur_Drive & "): " & ex.Message, False, "", False)
+            Call my_MsgBox("Cannot read the disk [" & cur_Drive & "]!", MessageBoxIcon.Exclamation, False)
+            Label_TotBytes.Text = ""
+            Label_TotFiles.Text = ""
+            Label_TotFiles.Tag = 0
+            Button_Disk_Analyze.Enabled = True
+            Button_Disk_Wipe.Enabled = True
+            Exit Sub
+        End Try
         cur_Analyze_Result_AL.Add(Files)
         totFiles = Files.Length
         For Each cur_Dir In Dirs
             Try
-                ' With AllDirectories, one unreadable folder anywhere in the subtree makes the
-                ' whole call throw. The Catch then drops every file under that top-level
-                ' directory, and none of them are counted.
-                Files = System.IO.Directory.GetFiles(cur_Dir, "*.*", System.IO.SearchOption.AllDirectories)
+                ' Folder by folder, so an unreadable folder drops only its own files.
+                Files = Get_Readable_Files(cur_Dir)
                 If (Files.Length > 0) Then
                     cur_Analyze_Result_AL.Add(Files)
                     totFiles = totFiles + Files.Length
@@ -227,6 +238,20 @@ Public Class Form_Main
         Button_Disk_Analyze.Enabled = True
         Button_Disk_Wipe.Enabled = True
     End Sub
+
+    ' Lists the files of my_Dir and of every folder under it; a folder that can't be read is
+    ' skipped alone.
+    Private Function Get_Readable_Files(ByVal my_Dir As String) As String()
+        Dim my_Files As New List(Of String)
+        Try
+            my_Files.AddRange(System.IO.Directory.GetFiles(my_Dir, "*.*", System.IO.SearchOption.TopDirectoryOnly))
+            For Each my_SubDir As String In System.IO.Directory.GetDirectories(my_Dir)
+                my_Files.AddRange(Get_Readable_Files(my_SubDir))
+            Next
+        Catch ex As Exception
+        End Try
+        Return my_Files.ToArray
+    End Function
 
     Private Sub Button_Disk_Wipe_Click(sender As Object, e As EventArgs) Handles Button_Disk_Wipe.Click
         Dim cur_Drive As String

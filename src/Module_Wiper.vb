@@ -78,7 +78,7 @@ Module Module_Wiper
                         int_Blocksize = 4000000 '4MB
                         int_Blocksize_Time = int_Blocksize + Int(my_Rand.NextDouble * 900000)
                     End If
-                    byt_D = Left(StrDup(int_Blocksize_Time, my_Char), int_Blocksize_Time)
+                    byt_D = Left(Replace(Space(int_Blocksize_Time), " ", my_Char), int_Blocksize_Time)
                     total_Count = Len(FormatNumber(file_Length, 0))
                     Do
                         ' Cancelling returns True and leaves the file only partly overwritten.
@@ -94,14 +94,15 @@ Module Module_Wiper
                             If int_Percent < 1 Then int_Percent = 1
                         Catch ex As Exception
                         End Try
-                        ' The length is reduced before writing. A negative result means this block
+                        ' The length is reduced before writing. Zero means this block ends the
+                        ' file and is written as the last one. A negative result means this block
                         ' passes the end, so the next steps restore the remainder, shrink the
                         ' block to it and write it as the last one.
                         file_Length = file_Length - (byt_D.Length)
-                        If file_Length = 0 Then Exit Do
+                        If file_Length = 0 Then file_Finished = True
                         If file_Length < 0 Then
                             file_Length = file_Length + (byt_D.Length)
-                            byt_D = Left(StrDup(Convert.ToInt32(file_Length), my_Char), int_Blocksize_Time)
+                            byt_D = Left(byt_D, Convert.ToInt32(file_Length))
                             Form_Main.Update_Progress_Bar(Form_Main.Label_Progress_File_Border, Form_Main.Label_Progress_File, file_Initial_Length, file_Initial_Length, True)
                             file_Finished = True
                         End If

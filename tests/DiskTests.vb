@@ -20,6 +20,10 @@ Public Class DiskTests
         If IO.Directory.Exists(Root) Then IO.Directory.Delete(Root, True)
     End Sub
 
+    ' The tests run as root, whom no folder denies: this thread reads the disk as "nobody".
+    Private Declare Function setfsuid Lib "libc" (ByVal my_Uid As Integer) As Integer
+    Private Declare Function chmod Lib "libc" (ByVal my_Path As String, ByVal my_Mode As Integer) As Integer
+
     Private Shared Sub Select_Allowed_System_Drive()
         Helpers.Click(Helpers.Main.CK_SystemDisk)
         Helpers.SystemDrive.Selected = True
@@ -51,6 +55,23 @@ Public Class DiskTests
         Helpers.Main.Button_Disk_Analyze.PerformClick()
         Assert.That(Helpers.Main.Label_TotFiles.Text, [Is].EqualTo("3"))
         Assert.That(Helpers.Main.Label_TotFiles.Tag, [Is].EqualTo(3))
+        chmod(Root & "/d1/d2", 0)
+        setfsuid(65534)
+        Try
+            Helpers.Main.Button_Disk_Analyze.PerformClick()
+        Finally
+            setfsuid(0)
+        End Try
+        Assert.That(Helpers.Main.Label_TotFiles.Tag, [Is].EqualTo(2))
+    End Sub
+
+    <Test>
+    Public Sub Analyze_And_Wipe_Report_A_Drive_That_Is_Gone()
+        Select_Allowed_System_Drive()
+        IO.Directory.Delete(Root, True)
+        Assert.That(Helpers.Answer(Sub() Helpers.Main.Button_Disk_Analyze.PerformClick(), "OK"), [Is].EqualTo({"Cannot read the disk [/:]!"}))
+        Assert.That(Wipe("Yes", "Yes", "OK", "OK").Skip(2), [Is].EqualTo({"Cannot read the disk [/:]!", "No files present on the selected disk!"}))
+        Assert.That(Helpers.Main.Button_Disk_Analyze.Enabled And Helpers.Main.Button_Disk_Wipe.Enabled, [Is].True)
     End Sub
 
     <Test>
