@@ -22,8 +22,6 @@ Public Class Form_Main
         Label_Progress_Total.Size = New System.Drawing.Size(0, Label_Progress_Border.Size.Height)
         Label_Progress_File.Location = Label_Progress_File_Border.Location
         Label_Progress_File.Size = New System.Drawing.Size(0, Label_Progress_File_Border.Size.Height)
-        Label_TotBytes.Text = ""
-        Label_TotFiles.Text = ""
         Label_Wipe_File.Text = ""
         Label_Wipe_Bytes.Text = ""
         PRV_HT_Files = New Hashtable()
@@ -99,7 +97,6 @@ Public Class Form_Main
         Dim cur_Drive As System.IO.DriveInfo
         Dim cur_ListViewItem As ListViewItem
         Dim cur_Drive_Letter As String = ""
-        Dim cur_Drive_String As String = ""
         Dim cur_Drive_GB As Long
         ListView_HardDisk.Items.Clear()
         For Each cur_Drive In cur_Drives
@@ -164,7 +161,6 @@ Public Class Form_Main
 
     Private Sub Button_Disk_Analyze_Click(sender As Object, e As EventArgs) Handles Button_Disk_Analyze.Click
         Dim cur_Dir As String
-        Dim cur_File_String As String
         Dim cur_Drive As String
         ' any code in here will fire when the button is clicked
         '   BASED ON:
@@ -175,7 +171,6 @@ Public Class Form_Main
         End If
         Label_TotBytes.Text = "Reading files info"
         Dim totFiles As Long
-        Dim curFile As Long
         Dim Dirs() As String
         Dim Files() As String
         Dim cur_Analyze_Result_AL As ArrayList = New ArrayList()
@@ -187,11 +182,6 @@ Public Class Form_Main
             ' The backslash is needed: "D:" alone refers to the current directory on that drive, not
             ' its root.
             Dirs = System.IO.Directory.GetDirectories(cur_Drive & "\")
-            Files = Nothing
-            cur_Dir = ""
-            cur_File_String = ""
-            totFiles = 0
-            curFile = 0
             'tolgo i file di root
             Files = System.IO.Directory.GetFiles(cur_Drive & "\", "*.*", System.IO.SearchOption.TopDirectoryOnly)
         Catch ex As Exception

@@ -12,27 +12,19 @@ Module Module_Wiper
         Dim int_Blocksize As Integer
         Dim file_Initial_Length As Double
         Dim file_Length As Double
-        Dim int_Passes1 As Double
-        Dim str_FileName As String
         Dim int_Blocksize_Time As Integer
         Dim file_Finished As Boolean
         Dim int_Passes As Double
         Dim my_Char As String
-        Dim int_Percent As Double
         Dim my_Rand As New Random
-        Dim WP_File As String
-        Dim total_Count As Integer
         Dim show_tooltips As Boolean
         Try
             my_Char = ""
-            WP_File = "es"
             If Config_Read("hideWipingTooltip", "", True) = "Y" And Not DAT_Command = True Then
                 show_tooltips = False
             Else
                 show_tooltips = True
             End If
-            If my_Passes = 1 Then WP_File = ""
-            str_FileName = System.IO.Path.GetFileName(my_File)
             If System.IO.File.Exists(my_File) Then
                 If (System.IO.File.GetAttributes(my_File) And System.IO.FileAttributes.ReadOnly) Then
                     ' Subtracting the flag is correct only because the If has just confirmed that
@@ -67,7 +59,6 @@ Module Module_Wiper
                     file_Length = file_D.Length
                     file_Initial_Length = file_D.Length
                     file_Finished = False
-                    int_Passes1 = 0
                     If file_Length < 1.5 * 10 ^ 7 Then
                         int_Blocksize = 500000
                         ' Small files use 500,000-byte blocks plus up to 49,999 random bytes, so
@@ -79,7 +70,6 @@ Module Module_Wiper
                         int_Blocksize_Time = int_Blocksize + Int(my_Rand.NextDouble * 900000)
                     End If
                     byt_D = Left(Replace(Space(int_Blocksize_Time), " ", my_Char), int_Blocksize_Time)
-                    total_Count = Len(FormatNumber(file_Length, 0))
                     Do
                         ' Cancelling returns True and leaves the file only partly overwritten.
                         If PRG_Exit = True Or GLB_BlockWipe = True Then
@@ -87,11 +77,8 @@ Module Module_Wiper
                             Return True
                         End If
                         Try
+                            ' The empty Catch keeps progress errors from stopping the wipe.
                             Form_Main.Update_Progress_Bar(Form_Main.Label_Progress_File_Border, Form_Main.Label_Progress_File, file_Initial_Length - file_Length, file_Initial_Length, True)
-                            ' A zero-length file makes this zero divided by zero. The empty Catch
-                            ' keeps progress errors from stopping the wipe.
-                            int_Percent = Convert.ToInt32((file_Initial_Length - file_Length) * 100 / file_Initial_Length)
-                            If int_Percent < 1 Then int_Percent = 1
                         Catch ex As Exception
                         End Try
                         ' The length is reduced before writing. Zero means this block ends the
@@ -111,7 +98,6 @@ Module Module_Wiper
                         ' character and byt_D.Length is also the byte count written.
                         file_D.Write(System.Text.Encoding.UTF8.GetBytes(byt_D), 0, byt_D.Length)
                         file_D.Flush()
-                        int_Passes1 = int_Passes1 + (byt_D.Length)
                     Loop Until file_Finished = True
                     file_D.Flush()
                     file_D.Close()
