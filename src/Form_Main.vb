@@ -248,10 +248,10 @@ Public Class Form_Main
         Dim curDriveInfo As System.IO.DriveInfo
         Dim TotFiles As Double
         Dim curLabel As String
-        Dim cur_File As Object
+        Dim cur_Files As Object
         Dim curFileName As Object
-        Dim curCurFile As Double
-        Dim curCurFiles_Err As Double
+        Dim curFileCount As Double
+        Dim curFileCount_Err As Double
         Dim cur_Analyze_Result_AL As ArrayList
         ' Clears any stop request left over from a previous wipe.
         GLB_BlockWipe = False
@@ -286,8 +286,8 @@ Public Class Form_Main
         'ora rifaccio l'analisi
         Call Button_Disk_Analyze_Click(Nothing, Nothing)
         TotFiles = Convert.ToDouble(Label_TotFiles.Tag)
-        curCurFile = 0
-        curCurFiles_Err = 0
+        curFileCount = 0
+        curFileCount_Err = 0
         If TotFiles = 0 Then
             Call my_MsgBox("No files present on the selected disk!", MessageBoxIcon.Exclamation, False)
             Exit Sub
@@ -305,9 +305,9 @@ Public Class Form_Main
         ' Each entry is a String array of paths. The first entry holds the root's own files and
         ' may be empty. Each other entry holds all files under one top-level directory that had at
         ' least one file.
-        For Each cur_File In cur_Analyze_Result_AL
-            For Each curFileName In cur_File
-                curCurFile = curCurFile + 1
+        For Each cur_Files In cur_Analyze_Result_AL
+            For Each curFileName In cur_Files
+                curFileCount = curFileCount + 1
                 Label_Wipe_File.Text = System.IO.Path.GetFileName(curFileName)
                 Application.DoEvents()
                 ' The file name is wiped only when the content wipe succeeded and no stop was
@@ -318,12 +318,12 @@ Public Class Form_Main
                     End If
                 Else
                     'cannot wipe file
-                    curCurFiles_Err = curCurFiles_Err + 1
+                    curFileCount_Err = curFileCount_Err + 1
                 End If
                 ' The Stop button and closing the form are only handled during the DoEvents calls.
                 ' The flags are checked here and again in the outer loop so that both loops exit.
                 If (PRG_Exit) Or (GLB_BlockWipe) Then Exit For
-                Call Update_Progress_Bar(Label_Progress_Border, Label_Progress_Total, curCurFile, TotFiles)
+                Call Update_Progress_Bar(Label_Progress_Border, Label_Progress_Total, curFileCount, TotFiles)
                 Call Update_FreeSpace(cur_Drive)
             Next
             If (PRG_Exit) Or (GLB_BlockWipe) Then Exit For
@@ -331,8 +331,8 @@ Public Class Form_Main
         If Not ((PRG_Exit) Or (GLB_BlockWipe)) Then
             ' If any file could not be wiped, the directories are left in place and the success
             ' message is skipped.
-            If (curCurFiles_Err > 0) Then
-                Call my_MsgBox("Warning: " & curCurFiles_Err & " files cannot be wiped (probably are locked by system)." & vbCrLf & vbCrLf & "All the other files have been deleted correctly.", MessageBoxIcon.Hand, False)
+            If (curFileCount_Err > 0) Then
+                Call my_MsgBox("Warning: " & curFileCount_Err & " files cannot be wiped (probably are locked by system)." & vbCrLf & vbCrLf & "All the other files have been deleted correctly.", MessageBoxIcon.Hand, False)
             Else
                 'delete directory
                 Try

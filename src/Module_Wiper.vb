@@ -8,13 +8,13 @@ Module Module_Wiper
     '****************************************************************************
     Public Function WipeFile(ByVal my_File As String, ByVal my_Passes As Integer) As Boolean
         Dim file_D As System.IO.FileStream
-        Dim byt_D As String
+        Dim str_Block As String
         Dim int_Blocksize As Integer
         Dim file_Initial_Length As Double
         Dim file_Length As Double
-        Dim int_Blocksize_Time As Integer
+        Dim int_Blocksize_Pass As Integer
         Dim file_Finished As Boolean
-        Dim int_Passes As Double
+        Dim int_Passes As Integer
         Dim my_Char As String
         Dim my_Rand As New Random
         Dim show_tooltips As Boolean
@@ -64,12 +64,12 @@ Module Module_Wiper
                         ' Small files use 500,000-byte blocks plus up to 49,999 random bytes, so
                         ' one block is 500,000 to 549,999 bytes. Files of 15,000,000 bytes or more
                         ' use 4,000,000 plus up to 899,999.
-                        int_Blocksize_Time = int_Blocksize + Int(my_Rand.NextDouble * 50000)
+                        int_Blocksize_Pass = int_Blocksize + Int(my_Rand.NextDouble * 50000)
                     Else
                         int_Blocksize = 4000000 '4MB
-                        int_Blocksize_Time = int_Blocksize + Int(my_Rand.NextDouble * 900000)
+                        int_Blocksize_Pass = int_Blocksize + Int(my_Rand.NextDouble * 900000)
                     End If
-                    byt_D = Left(Replace(Space(int_Blocksize_Time), " ", my_Char), int_Blocksize_Time)
+                    str_Block = Left(Replace(Space(int_Blocksize_Pass), " ", my_Char), int_Blocksize_Pass)
                     Do
                         ' Cancelling returns True and leaves the file only partly overwritten.
                         If PRG_Exit = True Or GLB_BlockWipe = True Then
@@ -85,18 +85,18 @@ Module Module_Wiper
                         ' file and is written as the last one. A negative result means this block
                         ' passes the end, so the next steps restore the remainder, shrink the
                         ' block to it and write it as the last one.
-                        file_Length = file_Length - (byt_D.Length)
+                        file_Length = file_Length - (str_Block.Length)
                         If file_Length = 0 Then file_Finished = True
                         If file_Length < 0 Then
-                            file_Length = file_Length + (byt_D.Length)
-                            byt_D = Left(byt_D, Convert.ToInt32(file_Length))
+                            file_Length = file_Length + (str_Block.Length)
+                            str_Block = Left(str_Block, Convert.ToInt32(file_Length))
                             Form_Main.Update_Progress_Bar(Form_Main.Label_Progress_File_Border, Form_Main.Label_Progress_File, file_Initial_Length, file_Initial_Length, True)
                             file_Finished = True
                         End If
                         Application.DoEvents()
                         ' Every fill character is below 128, so UTF-8 yields one byte per
-                        ' character and byt_D.Length is also the byte count written.
-                        file_D.Write(System.Text.Encoding.UTF8.GetBytes(byt_D), 0, byt_D.Length)
+                        ' character and str_Block.Length is also the byte count written.
+                        file_D.Write(System.Text.Encoding.UTF8.GetBytes(str_Block), 0, str_Block.Length)
                         file_D.Flush()
                     Loop Until file_Finished = True
                     file_D.Flush()
@@ -112,7 +112,7 @@ Module Module_Wiper
         End Try
     End Function
     Public Function Wipe_FileName(ByVal my_File As String) As Boolean
-        Dim str_Fileinfo As System.IO.FileInfo
+        Dim file_Info As System.IO.FileInfo
         Dim objWrite As System.IO.StreamWriter
         Dim i As Integer
         Dim myrandom As Random = New Random
@@ -131,10 +131,10 @@ Reg_FileName:
                 Application.DoEvents()
                 GoTo Reg_FileName
             End If
-            str_Fileinfo = New System.IO.FileInfo(my_File)
-            str_Fileinfo.MoveTo(str_randrep)
+            file_Info = New System.IO.FileInfo(my_File)
+            file_Info.MoveTo(str_randrep)
             System.Threading.Thread.Sleep(10)
-            str_Fileinfo = Nothing
+            file_Info = Nothing
             ' Append is False, so the file is truncated to the single character written next.
             objWrite = New System.IO.StreamWriter(str_randrep, False)
             objWrite.Write(Chr(0))
