@@ -4,7 +4,7 @@ Public Class Form_Main
     Private Sub Form_Main_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Setting PRG_Exit lets a wipe that is still running stop after the current file, because
         ' the wipe loop checks it after every file.
-        My_Disk_Wiper.Module_MyFunctions.PRG_Exit = True
+        PRG_Exit = True
     End Sub
 
     Private Sub Form_Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -29,7 +29,7 @@ Public Class Form_Main
         Call WEB_Verify_MD5_EXE()
         Call Donate_Check(PRG_Donate_Days)
         PRG_Loading = False
-        If My_Disk_Wiper.Module_MyFunctions.PRG_Exit Then
+        If PRG_Exit Then
             Application.Exit()
         End If
         Call initDrives()
